@@ -11,6 +11,7 @@ Public Class Form1Tests
             Assert.Equal(esperado, form.validaDados())
         End Using
     End Sub
+
     <Fact>
     Public Sub GerarCsvGravaAsCategorias()
         Dim destino As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".csv")
